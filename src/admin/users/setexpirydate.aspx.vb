@@ -23,7 +23,7 @@ Partial Public Class admin_users_setexpirydate
                 TBA_Expires_At_Date.SelectedDate = CType(Session("ExpiryDate"), Date)
                 TBA_Expires_At_Time.SelectedDate = CType(Session("ExpiryDate"), Date)
 
-                ExpiryDateRadioList.SelectedValue = CType(Session("ExpiryType"), String)
+                ExpiryDateRadioList.SelectedValue = Session("ExpiryType")
             Else
                 ' Setting SelectedValue in code does not raise SelectedIndexChanged, so the type
                 ' list is disabled here directly.
@@ -102,10 +102,9 @@ Partial Public Class admin_users_setexpirydate
 
     Protected Sub SaveChangesButton_Click(sender As Object, e As System.EventArgs) Handles SaveChangesButton.Click
 
-        Dim radioListValue As String = TimeBasedRadioList.SelectedValue
         Dim expiryDate As String = ""
 
-        Select Case radioListValue
+        Select Case TimeBasedRadioList.SelectedValue
 
             Case "Expires_In"
                 ' Interval "n" is minutes; "m" would add months. Each step goes through the String
@@ -130,8 +129,7 @@ Partial Public Class admin_users_setexpirydate
         Passwordstate.User.SetUserExpiryDate(Session("ForUserID"), Session("ForFirstName"), Session("ForSurname"), expiryDate, expiryType)
 
         ' Close the Radwindow (dont need to refresh the entire page)
-        Dim s As String = "CloseAndRebind();"
-        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "javascriptFunction", s.ToString(), True)
+        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "javascriptFunction", "CloseAndRebind();", True)
 
     End Sub
 
